@@ -4,8 +4,8 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub Browser_IsTitledAndShowsHomePage()
-        Using program As New Program()
-            Dim browser As Browser = program.WaitFor(Of Browser)()
+        Using app As New Program()
+            Dim browser As Browser = Program.WaitFor(Of Browser)()
             Assert.Equal("FoodSearch", browser.Text)
             Assert.Contains("Welcome to FoodSearch.", Page(browser).Text)
         End Using
@@ -16,15 +16,15 @@ Public Class BrowserTests
         Dim second As String = Path.Combine(Program.Folder, "site", "second.html")
         File.WriteAllText(second, "<p>Second page</p>")
         Try
-            Using program As New Program()
-                Dim browser As Browser = program.WaitFor(Of Browser)()
+            Using app As New Program()
+                Dim browser As Browser = Program.WaitFor(Of Browser)()
                 Dim back As Control = browser.Controls("BtnBack")
                 Dim forward As Control = browser.Controls("BtnForward")
                 Assert.False(back.Enabled)
                 Assert.False(forward.Enabled)
 
                 ' Stands in for a clicked link.
-                Dim url As String = String.Format("http://localhost:{0}/second.html", program.PortOf(browser))
+                Dim url As String = String.Format("http://localhost:{0}/second.html", Program.PortOf(browser))
                 browser.Invoke(New MethodInvoker(Sub() Page(browser).Navigate(url, Nothing, Nothing, Nothing, Nothing)))
                 Assert.True(back.Enabled)
                 Assert.False(forward.Enabled)
@@ -50,8 +50,8 @@ Public Class BrowserTests
         Dim folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Directory.CreateDirectory(folder)
         Dim known As String() = Directory.GetFiles(folder)
-        Using program As New Program()
-            Click(program.WaitFor(Of Browser)(), "BtnPrint")
+        Using app As New Program()
+            Click(Program.WaitFor(Of Browser)(), "BtnPrint")
             For i As Integer = 1 To 100
                 For Each printed As String In Directory.GetFiles(folder).Except(known)
                     Dim pdftotext As New ProcessStartInfo("pdftotext", """" & printed & """ -")
@@ -67,11 +67,11 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub About_OpensModalOverBrowserUntilOk()
-        Using program As New Program()
-            Dim browser As Browser = program.WaitFor(Of Browser)()
+        Using app As New Program()
+            Dim browser As Browser = Program.WaitFor(Of Browser)()
             ' The click returns only when the dialog closes.
             browser.BeginInvoke(New MethodInvoker(Sub() CType(browser.Controls("BtnAbout"), IButtonControl).PerformClick()))
-            Dim about As FrmAbout = program.WaitFor(Of FrmAbout)()
+            Dim about As FrmAbout = Program.WaitFor(Of FrmAbout)()
             about.Invoke(New MethodInvoker(Sub()
                                                Assert.True(about.Modal)
                                                Assert.Same(browser, about.Owner)
@@ -89,8 +89,8 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub Buttons_TextIsBlackOnlyWhileHovered()
-        Using program As New Program()
-            Dim browser As Browser = program.WaitFor(Of Browser)()
+        Using app As New Program()
+            Dim browser As Browser = Program.WaitFor(Of Browser)()
             Dim hover As MethodInfo = GetType(Control).GetMethod("OnMouseHover", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim leave As MethodInfo = GetType(Control).GetMethod("OnMouseLeave", BindingFlags.NonPublic Or BindingFlags.Instance)
             For Each name As String In New String() {"BtnBack", "BtnForward", "BtnPrint", "BtnAbout", "BtnExit"}
@@ -104,23 +104,17 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Exit_StopsServerAndEndsProgram()
-        Dim program As New Program()
-        Dim browser As Browser = program.WaitFor(Of Browser)()
-        Dim port As Integer = program.PortOf(browser)
-        Click(browser, "BtnExit")
-        Assert.True(program.Ended())
-        Assert.True(program.IsFree(port))
-    End Sub
-
-    <Fact>
-    Public Sub ClosingWindow_StopsServerAndEndsProgram()
-        Dim program As New Program()
-        Dim browser As Browser = program.WaitFor(Of Browser)()
-        Dim port As Integer = program.PortOf(browser)
-        browser.Invoke(New MethodInvoker(AddressOf browser.Close))
-        Assert.True(program.Ended())
-        Assert.True(program.IsFree(port))
+    Public Sub ExitAndClosingWindow_EachStopServerAndEndProgram()
+        Dim endings As Action(Of Browser)() = {Sub(browser) Click(browser, "BtnExit"), _
+                                               Sub(browser) browser.Invoke(New MethodInvoker(AddressOf browser.Close))}
+        For Each ending As Action(Of Browser) In endings
+            Dim app As New Program()
+            Dim browser As Browser = Program.WaitFor(Of Browser)()
+            Dim port As Integer = Program.PortOf(browser)
+            ending(browser)
+            Assert.True(app.Ended())
+            Assert.True(Program.IsFree(port))
+        Next
     End Sub
 
     ' Clicks the named button on the form's own thread, as a user would.

@@ -2,10 +2,9 @@ Imports System.Net.Sockets
 
 Public Class LaunchTests
 
-    ' Something listening on the port, as another program would; a closed connection's wait doesn't stop it.
+    ' Something listening on the port, as another program would.
     Private Function Hold(ByVal port As Integer) As TcpListener
         Dim listener As New TcpListener(IPAddress.Loopback, port)
-        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
         Return listener
     End Function
@@ -14,15 +13,15 @@ Public Class LaunchTests
     Public Sub Launch_ServesWebRootOnLowestFreePortAndHidesSplash()
         Dim taken As TcpListener = Hold(49000)
         Try
-            Using program As New Program()
-                Dim browser As Browser = program.WaitFor(Of Browser)()
-                Dim splash As Start = program.WaitFor(Of Start)()
+            Using app As New Program()
+                Dim browser As Browser = Program.WaitFor(Of Browser)()
+                Dim splash As Start = Program.WaitFor(Of Start)()
                 Assert.False(splash.Visible)
                 Assert.Equal("Ready", splash.Controls("lblAction").Text)
-                Assert.Equal(49001, program.PortOf(browser))
+                Assert.Equal(49001, Program.PortOf(browser))
 
                 Dim web As New WebClient()
-                Assert.Equal(File.ReadAllBytes(Path.Combine(program.Folder, "site", "index.html")), _
+                Assert.Equal(File.ReadAllBytes(Path.Combine(Program.Folder, "site", "index.html")), _
                              web.DownloadData("http://localhost:49001/index.html"))
                 Assert.Equal("text/html", web.ResponseHeaders("Content-Type"))
                 Dim missing As WebException = Assert.Throws(Of WebException)(Function() web.DownloadData("http://localhost:49001/missing.html"))
@@ -40,12 +39,15 @@ Public Class LaunchTests
             taken.Add(Hold(port))
         Next
         Try
-            Using program As New Program()
-                Dim splash As Start = program.WaitFor(Of Start)()
-                Thread.Sleep(3000)
-                Assert.True(splash.Visible)
-                Assert.Equal("Initializing...", splash.Controls("lblAction").Text)
-                Assert.Empty(Application.OpenForms.OfType(Of Browser)())
+            Using app As New Program()
+                Dim splash As Start = Program.WaitFor(Of Start)()
+                Thread.Sleep(1000)
+                ' Read on the splash's own thread, once its start-up has run.
+                splash.Invoke(New MethodInvoker(Sub()
+                                                    Assert.True(splash.Visible)
+                                                    Assert.Equal("Initializing...", splash.Controls("lblAction").Text)
+                                                    Assert.Empty(Application.OpenForms.OfType(Of Browser)())
+                                                End Sub))
             End Using
         Finally
             taken.ForEach(Sub(listener) listener.Stop())

@@ -35,8 +35,10 @@ Friend Class Program
 
     Public Sub Dispose() Implements IDisposable.Dispose
         ' Closing the browser stops its server too; the splash alone is ended as it stands.
-        Dim last As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-        If ui.IsAlive Then last.Invoke(New MethodInvoker(AddressOf last.Close))
+        If ui.IsAlive Then
+            Dim last As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+            last.Invoke(New MethodInvoker(AddressOf last.Close))
+        End If
         ui.Join()
     End Sub
 

@@ -49,11 +49,11 @@ Public Class BrowserTests
         ' The PDF printer writes each job into ~/PDF.
         Dim folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Directory.CreateDirectory(folder)
-        Dim known As String() = Directory.GetFiles(folder)
+        Dim started As DateTime = DateTime.Now
         Using app As New Program()
             Click(Program.WaitFor(Of Browser)(), "BtnPrint")
             For i As Integer = 1 To 100
-                For Each printed As String In Directory.GetFiles(folder).Except(known)
+                For Each printed As String In Directory.GetFiles(folder).Where(Function(pdf) File.GetLastWriteTime(pdf) >= started)
                     Dim pdftotext As New ProcessStartInfo("pdftotext", """" & printed & """ -")
                     pdftotext.UseShellExecute = False
                     pdftotext.RedirectStandardOutput = True

@@ -5,9 +5,9 @@ Public Class BrowserTests
     <Fact>
     Public Sub Browser_IsTitledAndShowsHomePage()
         Using app As New Program()
-            Dim browser As Browser = Program.WaitFor(Of Browser)()
+            Dim browser As Browser = Program.WaitForBrowser()
             Assert.Equal("FoodSearch", browser.Text)
-            Assert.Contains("Welcome to FoodSearch.", Page(browser).Text)
+            Assert.Contains("Welcome to FoodSearch.", Program.Page(browser).Text)
         End Using
     End Sub
 
@@ -17,7 +17,7 @@ Public Class BrowserTests
         File.WriteAllText(second, "<p>Second page</p>")
         Try
             Using app As New Program()
-                Dim browser As Browser = Program.WaitFor(Of Browser)()
+                Dim browser As Browser = Program.WaitForBrowser()
                 Dim back As Control = browser.Controls("BtnBack")
                 Dim forward As Control = browser.Controls("BtnForward")
                 Assert.False(back.Enabled)
@@ -25,17 +25,17 @@ Public Class BrowserTests
 
                 ' Stands in for a clicked link.
                 Dim url As String = String.Format("http://localhost:{0}/second.html", Program.PortOf(browser))
-                browser.Invoke(New MethodInvoker(Sub() Page(browser).Navigate(url, Nothing, Nothing, Nothing, Nothing)))
+                browser.Invoke(New MethodInvoker(Sub() Program.Page(browser).Navigate(url, Nothing, Nothing, Nothing, Nothing)))
                 Assert.True(back.Enabled)
                 Assert.False(forward.Enabled)
 
                 Click(browser, "BtnBack")
-                Assert.Contains("Welcome to FoodSearch.", Page(browser).Text)
+                Assert.Contains("Welcome to FoodSearch.", Program.Page(browser).Text)
                 Assert.False(back.Enabled)
                 Assert.True(forward.Enabled)
 
                 Click(browser, "BtnForward")
-                Assert.Equal("Second page", Page(browser).Text)
+                Assert.Equal("Second page", Program.Page(browser).Text)
                 Assert.True(back.Enabled)
                 Assert.False(forward.Enabled)
             End Using
@@ -51,7 +51,7 @@ Public Class BrowserTests
         Directory.CreateDirectory(folder)
         Dim started As DateTime = DateTime.Now
         Using app As New Program()
-            Click(Program.WaitFor(Of Browser)(), "BtnPrint")
+            Click(Program.WaitForBrowser(), "BtnPrint")
             For i As Integer = 1 To 100
                 For Each printed As String In Directory.GetFiles(folder).Where(Function(pdf) File.GetLastWriteTime(pdf) >= started)
                     Dim pdftotext As New ProcessStartInfo("pdftotext", """" & printed & """ -")
@@ -68,10 +68,10 @@ Public Class BrowserTests
     <Fact>
     Public Sub About_OpensModalOverBrowserUntilOk()
         Using app As New Program()
-            Dim browser As Browser = Program.WaitFor(Of Browser)()
+            Dim browser As Browser = Program.WaitForBrowser()
             ' The click returns only when the dialog closes.
             browser.BeginInvoke(New MethodInvoker(Sub() CType(browser.Controls("BtnAbout"), IButtonControl).PerformClick()))
-            Dim about As FrmAbout = Program.WaitFor(Of FrmAbout)()
+            Dim about As FrmAbout = Program.WaitFor(Of FrmAbout)(Function(shown) shown.Controls("lblTitle").Text <> "")
             about.Invoke(New MethodInvoker(Sub()
                                                Assert.True(about.Modal)
                                                Assert.Same(browser, about.Owner)
@@ -90,7 +90,7 @@ Public Class BrowserTests
     <Fact>
     Public Sub Buttons_TextIsBlackOnlyWhileHovered()
         Using app As New Program()
-            Dim browser As Browser = Program.WaitFor(Of Browser)()
+            Dim browser As Browser = Program.WaitForBrowser()
             Dim hover As MethodInfo = GetType(Control).GetMethod("OnMouseHover", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim leave As MethodInfo = GetType(Control).GetMethod("OnMouseLeave", BindingFlags.NonPublic Or BindingFlags.Instance)
             For Each name As String In New String() {"BtnBack", "BtnForward", "BtnPrint", "BtnAbout", "BtnExit"}
@@ -109,7 +109,7 @@ Public Class BrowserTests
                                                Sub(browser) browser.Invoke(New MethodInvoker(AddressOf browser.Close))}
         For Each ending As Action(Of Browser) In endings
             Dim app As New Program()
-            Dim browser As Browser = Program.WaitFor(Of Browser)()
+            Dim browser As Browser = Program.WaitForBrowser()
             Dim port As Integer = Program.PortOf(browser)
             ending(browser)
             Assert.True(app.Ended())
@@ -121,9 +121,5 @@ Public Class BrowserTests
     Private Sub Click(ByVal form As Form, ByVal name As String)
         form.Invoke(New MethodInvoker(Sub() CType(form.Controls(name), IButtonControl).PerformClick()))
     End Sub
-
-    Private Function Page(ByVal browser As Browser) As AxSHDocVw.AxWebBrowser
-        Return browser.Controls.OfType(Of AxSHDocVw.AxWebBrowser)().Single()
-    End Function
 
 End Class

@@ -14,8 +14,8 @@ Public Class LaunchTests
         Dim taken As TcpListener = Hold(49000)
         Try
             Using app As New Program()
-                Dim browser As Browser = Program.WaitFor(Of Browser)()
-                Dim splash As Start = Program.WaitFor(Of Start)()
+                Dim browser As Browser = Program.WaitForBrowser()
+                Dim splash As Start = Program.WaitFor(Of Start)(Function(shown) True)
                 Assert.False(splash.Visible)
                 Assert.Equal("Ready", splash.Controls("lblAction").Text)
                 Assert.Equal(49001, Program.PortOf(browser))
@@ -40,7 +40,7 @@ Public Class LaunchTests
         Next
         Try
             Using app As New Program()
-                Dim splash As Start = Program.WaitFor(Of Start)()
+                Dim splash As Start = Program.WaitFor(Of Start)(Function(shown) True)
                 Thread.Sleep(1000)
                 ' Read on the splash's own thread, once its start-up has run.
                 splash.Invoke(New MethodInvoker(Sub()

@@ -8,7 +8,7 @@ Imports System.Reflection
 Friend Class Program
     Implements IDisposable
 
-    Public Shared ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+    Public Shared ReadOnly Folder As String = Path.GetDirectoryName(GetType(Program).Assembly.Location)
     Private ReadOnly ui As New Thread(AddressOf Start.Main)
 
     Public Sub New()
@@ -19,13 +19,23 @@ Friend Class Program
         ui.Start()
     End Sub
 
-    Public Shared Function WaitFor(Of T As Form)() As T
+    ' The first open form of the type that the given test finds ready.
+    Public Shared Function WaitFor(Of T As Form)(ByVal ready As Func(Of T, Boolean)) As T
         For i As Integer = 1 To 100
-            Dim found As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(form) form.IsHandleCreated)
+            Dim found As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(form) form.IsHandleCreated AndAlso ready(form))
             If found IsNot Nothing Then Return found
             Thread.Sleep(100)
         Next
         Throw New TimeoutException(GetType(T).Name & " did not open")
+    End Function
+
+    ' The browser window once it shows a page.
+    Public Shared Function WaitForBrowser() As Browser
+        Return WaitFor(Of Browser)(Function(browser) Page(browser).Text <> "")
+    End Function
+
+    Public Shared Function Page(ByVal browser As Browser) As AxSHDocVw.AxWebBrowser
+        Return browser.Controls.OfType(Of AxSHDocVw.AxWebBrowser)().Single()
     End Function
 
     ' True once Main has returned.

@@ -50,6 +50,8 @@ Partial Public Class Start
             Return False
         Catch
             Return True
+        Finally
+            client.Close()
         End Try
     End Function
 
@@ -124,6 +126,8 @@ Partial Public Class Start
         Me.Refresh()
         Dim web As New WebClient
         Dim stream As System.IO.Stream = web.OpenRead(url)
+        stream.Close()
+        web.Dispose()
     End Sub
 
     'start up Windows Internet Explorer, pointing it to our embedded Web server.

@@ -13,8 +13,6 @@ Friend Class Program
 
     Public Sub New()
         Environment.CurrentDirectory = Folder
-        ' Each run's start-up request keeps its connection, once in the program's life but once a test here.
-        ServicePointManager.DefaultConnectionLimit = 100
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
     End Sub

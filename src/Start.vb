@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports System.Configuration
 Imports Cassini
 Imports System.Net
-imports system.net.sockets
+Imports System.Net.Sockets
 Imports System.Threading
 Imports System.IO
 

@@ -121,7 +121,7 @@ Public Class Browser
         FrmAbout.Dispose()
     End Sub
 
-    Private Sub AxWebBrowser1_CommandStateChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_CommandStateChangeEvent) Handles internetExplorer.CommandStateChange
+    Private Sub internetExplorer_CommandStateChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_CommandStateChangeEvent) Handles internetExplorer.CommandStateChange
         ' Command 2 and 1 are the browser's back and forward commands; the buttons stay enabled
         ' only while history allows that step.
         Select Case e.command
